@@ -1096,7 +1096,7 @@ Public Class frmMain
 
       Dim item As ListViewItem
 
-      item = Me.lvwTasks.FocusedItem
+      item = Me.lvwTasks.Items(e.Item)
 
       UpdateTask(Integer.Parse(item.SubItems(1).Text), e.Label)
 

@@ -51,13 +51,18 @@ Friend Module Gui
             answers.Enqueue(a)
         Next
         action()
+        WaitFor(Function() answers.Count = 0)
+        If failure IsNot Nothing Then Throw New Exception("dialog answer failed", failure)
+        Assert.True(answers.Count = 0, answers.Count & " dialog(s) expected but not shown; seen: " & String.Join(" | ", Seen))
+    End Sub
+
+    ''' <summary>Lets the UI thread handle its events until done answers True, for five seconds at most.</summary>
+    Friend Sub WaitFor(ByVal done As Func(Of Boolean))
         Dim until As Date = Date.Now.AddSeconds(5)
-        While answers.Count > 0 AndAlso Date.Now < until
+        While Not done() AndAlso Date.Now < until
             Application.DoEvents()
             Thread.Sleep(20)
         End While
-        If failure IsNot Nothing Then Throw New Exception("dialog answer failed", failure)
-        Assert.True(answers.Count = 0, answers.Count & " dialog(s) expected but not shown; seen: " & String.Join(" | ", Seen))
     End Sub
 
     Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
@@ -105,11 +110,17 @@ Friend Module Gui
         Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Descendants(c)))
     End Function
 
-    ''' <summary>Types text into the open label edit box of a list and presses Enter.</summary>
+    ''' <summary>Types text into the open label edit box of a list (Mono's, held by its item area) and presses Enter.</summary>
     Friend Sub TypeLabel(ByVal list As ListView, ByVal text As String)
-        Dim box As TextBox = Descendants(list).OfType(Of TextBox).First(Function(b) b.Visible)
+        Dim items As Object = GetType(ListView).GetField("item_control", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(list)
+        Dim box As TextBox = CType(items.GetType().GetField("edit_text_box", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(items), TextBox)
         box.Text = text
-        box.GetType().GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {New KeyEventArgs(Keys.Enter)})
+        Raise(box, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+    End Sub
+
+    ''' <summary>Raises a control's event as its own input handling does, e.g. OnDoubleClick.</summary>
+    Friend Sub Raise(ByVal target As Object, ByVal method As String, ByVal args As EventArgs)
+        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
     End Sub
 
     ''' <summary>Starts the program's main window as the program does; answers go to the dialogs its Load opens.</summary>
