@@ -106,6 +106,10 @@ Public Class frmMain
 
           Me.Close()
 
+        ElseIf frm.response = frmTrial.responseType.FullyLicensed Then
+
+          license = licenseType.Full
+
         End If
 
 

@@ -33,8 +33,8 @@ Public Class frmTrial
     End Enum
 
     ''' <summary>
-    ''' This stays Cancel unless Continue is clicked; closing the window or registering leaves it
-    ''' unchanged.
+    ''' This stays Cancel unless Continue is clicked or a registration succeeds; closing the window
+    ''' leaves it unchanged.
     ''' </summary>
     Public response As responseType = responseType.Cancel
 
@@ -131,10 +131,13 @@ Public Class frmTrial
     End Sub
 
     Private Sub btnRegister_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRegister.Click
-        ' The registration result is not read back here, so response and trialStatus do not
-        ' change.
+        ' A successful registration leaves the entries fully licensed: answer FullyLicensed and close.
         Dim frmRegister As New frmRegister
         frmRegister.ShowDialog()
+        If Security.GetTrialStatus(app) = Security.TrialStatus.FullyLicensed Then
+            response = responseType.FullyLicensed
+            Me.Close()
+        End If
     End Sub
 
     Private Sub picPayPal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picPayPal.Click

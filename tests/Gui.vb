@@ -82,12 +82,17 @@ Friend Module Gui
         End If
         answered.Add(dialog)
         Seen.Add(TextOf(dialog))
-        Try
-            answers.Dequeue()(dialog)
-        Catch ex As Exception
-            failure = If(failure, ex)
-            dialog.Close()
-        End Try
+        ' Answered from the message loop, not inside Tick, so the dialogs an answer opens get answered too.
+        Dim answer As Action(Of Form) = answers.Dequeue()
+        dialog.BeginInvoke(New Action(
+            Sub()
+                Try
+                    answer(dialog)
+                Catch ex As Exception
+                    failure = If(failure, ex)
+                    dialog.Close()
+                End Try
+            End Sub))
     End Sub
 
     Private Function TextOf(ByVal dialog As Form) As String
