@@ -40,6 +40,12 @@ Public MustInherit Class ProgramTest
         If savedRegistry Is Nothing Then key.DeleteValue(RegistryValue, False) Else key.SetValue(RegistryValue, savedRegistry)
     End Sub
 
+    ''' <summary>A serial number as the windows show it: scrambled, in five groups of four.</summary>
+    Protected Shared Function Shown(ByVal serialNumber As String) As String
+        Dim s As String = ObveRix.Security.Scramble(serialNumber)
+        Return s.Substring(0, 4) & "-" & s.Substring(4, 4) & "-" & s.Substring(8, 4) & "-" & s.Substring(12, 4) & "-" & s.Substring(16, 4)
+    End Function
+
     Protected Shared Function RegistryEntry() As String
         Return CStr(Registry.LocalMachine.OpenSubKey(RegistryKey)?.GetValue(RegistryValue))
     End Function

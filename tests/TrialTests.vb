@@ -20,11 +20,6 @@ Public Class TrialTests
         Return "promo#" & Date.Today.AddDays(days).ToString("ddMMyyyy") & "#" & If(serialNumber, Serial) & "#ls"
     End Function
 
-    Private Shared Function Shown(ByVal serialNumber As String) As String
-        Dim s As String = Security.Scramble(serialNumber)
-        Return s.Substring(0, 4) & "-" & s.Substring(4, 4) & "-" & s.Substring(8, 4) & "-" & s.Substring(12, 4) & "-" & s.Substring(16, 4)
-    End Function
-
     ''' <summary>Starts the program; the evaluation dialog is closed with its close box after answer looked at it.</summary>
     Private Shared Sub StartAndCloseTheDialog(ByVal answer As Action(Of frmTrial), ByVal ParamArray messages() As Action(Of Form))
         Gui.Run(
