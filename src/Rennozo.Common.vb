@@ -30,7 +30,7 @@ Namespace Global.Rennozo.Common.Registry
         End Function
 
         Public Shared Function DoesRegistryValueExist(ByVal key As String, ByVal valueName As String) As Boolean
-            Dim regKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(key)
+            Dim regKey As Microsoft.Win32.RegistryKey = GetHive(True).OpenSubKey(key)
             If regKey Is Nothing Then Return False
             Dim exists As Boolean = regKey.GetValue(valueName) IsNot Nothing
             regKey.Close()
