@@ -25,8 +25,9 @@ Public MustInherit Class ProgramTest
             If File.Exists(name) Then File.Delete(name)
         Next
         File.WriteAllText(TasksFile, "")
-        savedRegistry = Registry.LocalMachine.CreateSubKey(RegistryKey).GetValue(RegistryValue)
-        Registry.LocalMachine.CreateSubKey(RegistryKey).DeleteValue(RegistryValue, False)
+        Dim key As RegistryKey = Registry.LocalMachine.CreateSubKey(RegistryKey)
+        savedRegistry = key.GetValue(RegistryValue)
+        key.DeleteValue(RegistryValue, False)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
