@@ -1019,6 +1019,8 @@ Public Class frmMain
 
             MsgBox("sorry - an error has occurred - ReadTasksFromFile - total seconds is " & totalSecs.ToString)
 
+            srReadTasksFromFile.Close()
+
             Exit Sub
 
           End If
@@ -1039,6 +1041,8 @@ Public Class frmMain
       ' A line that fails Integer.Parse ends up here. No task has been added yet at this point, so
       ' the list starts empty.
       MsgBox("Rennozo - Time - ReadTasksFromFile - error reading from file " & ex.Message)
+
+      srReadTasksFromFile.Close()
 
       Exit Sub
 

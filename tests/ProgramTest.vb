@@ -31,9 +31,6 @@ Public MustInherit Class ProgramTest
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' Lets go of files the program left open (ReadTasksFromFile keeps tasks.txt open after a negative total).
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
         For Each pair In savedFiles
             If pair.Value Is Nothing Then File.Delete(pair.Key) Else File.WriteAllBytes(pair.Key, pair.Value)
         Next

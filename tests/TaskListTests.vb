@@ -187,16 +187,27 @@ Public Class TaskListTests
     End Sub
 
     <Fact>
-    Public Sub TasksFileSkipsMalformedLinesAndStopsAtANegativeTotal()
+    Public Sub TasksFileSkipsMalformedLines()
         Gui.Run(
             Sub()
                 Dim main As frmMain = Start("Alpha~5" & vbLf & "no tilde" & vbLf & "a~1~2" & vbLf & "Beta~90000" & vbLf)
                 Assert.Equal({"Alpha 1 00:00:05", "Beta 2 25:00:00"}, Rows(main))
-                main.Close()
-                File.WriteAllText(TasksFile, "Alpha~5" & vbLf & "Beta~-1" & vbLf)
-                main = Gui.Open(Gui.Press("btnContinue"), Gui.Press("OK"))
-                Assert.Equal("sorry - an error has occurred - ReadTasksFromFile - total seconds is -1", Gui.Seen.Last())
+            End Sub)
+    End Sub
+
+    <Theory>
+    <InlineData("-1", "sorry - an error has occurred - ReadTasksFromFile - total seconds is -1")>
+    <InlineData("x", "Rennozo - Time - ReadTasksFromFile - error reading from file ")>
+    Public Sub ABadTotalStopsTheLoadAndLetsGoOfTheFile(ByVal total As String, ByVal message As String)
+        Gui.Run(
+            Sub()
+                File.WriteAllText(TasksFile, "Alpha~5" & vbLf & "Beta~" & total & vbLf)
+                Dim main As frmMain = Gui.Open(Gui.Press("btnContinue"), Gui.Press("OK"))
+                Assert.StartsWith(message, Gui.Seen.Last())
                 Assert.Empty(Rows(main))
+                main.btnCreateTask.PerformClick()
+                Gui.TypeLabel(main.lvwTasks, "Gamma")
+                Assert.Equal({"Gamma~0"}, File.ReadAllLines(TasksFile))
             End Sub)
     End Sub
 
