@@ -421,8 +421,8 @@ Public Class frmMain
     DisplayTime(Me.timerTime)
 
     ' Example: lastTimerTime 41 and timerTime 42 gives 1, so one second is added to the allocated
-    ' task. A negative value means the clock went backwards relative to startTime, and this stops
-    ' the tick with an exception.
+    ' task. Both times are UTC, so a daylight-saving change moves neither. A negative value means
+    ' the system clock was set back after startTime, and this stops the tick with an exception.
     secondsSinceLastTick = timerTime - lastTimerTime
 
     lastTimerTime = timerTime
@@ -497,7 +497,7 @@ Public Class frmMain
 
     Dim endTime As Date
 
-    endTime = Date.Now
+    endTime = Date.UtcNow
 
     Return GetTimeSpanAsSeconds(endTime.Subtract(startTime))
 
@@ -513,7 +513,7 @@ Public Class frmMain
 
     Me.timerState = TimerStatus.Running
 
-    startTime = DateTime.Now
+    startTime = DateTime.UtcNow
 
     UpdateButtons()
 

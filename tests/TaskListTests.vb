@@ -133,6 +133,34 @@ Public Class TaskListTests
     End Sub
 
     <Fact>
+    Public Sub ClockKeepsBookingWhenLocalTimeGoesBackAnHour()
+        Dim zone As String = Environment.GetEnvironmentVariable("TZ")
+        Try
+            LocalZone("Etc/GMT-2")
+            Gui.Run(
+                Sub()
+                    Dim main As frmMain = Start("Alpha~0" & vbLf)
+                    Pick(main, 0)
+                    main.btnAllocate.PerformClick()
+                    main.btnStart.PerformClick()
+                    Gui.WaitFor(Function() main.lblTime.Text = "00:00:01")
+                    LocalZone("Etc/GMT-1") ' as at the end of summer time
+                    Dim until As Date = Date.UtcNow.AddSeconds(1.5)
+                    Gui.WaitFor(Function() Date.UtcNow > until)
+                    main.btnStop.PerformClick()
+                    Assert.Contains(Rows(main)(0), {"Alpha 1 00:00:02", "Alpha 1 00:00:03"})
+                End Sub)
+        Finally
+            LocalZone(zone)
+        End Try
+    End Sub
+
+    Private Shared Sub LocalZone(ByVal name As String)
+        Environment.SetEnvironmentVariable("TZ", name)
+        TimeZoneInfo.ClearCachedData()
+    End Sub
+
+    <Fact>
     Public Sub ResetSetsEachConfirmedCheckedTaskBackToZero()
         Gui.Run(
             Sub()
