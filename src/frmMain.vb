@@ -56,7 +56,7 @@ Public Class frmMain
 
 #Region " Form Load "
 
-  Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+  Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     Dim programCode As String = "TI12"
 
