@@ -335,8 +335,6 @@ Public Class frmMain
 
     For Each task In m_colTasks
 
-      item = New ListViewItem
-
       item = lvwTasks.Items.Add(task.Description)
 
       item.SubItems.Add(task.Id.ToString())
@@ -613,7 +611,7 @@ Public Class frmMain
   ''' </summary>
   Private Sub CreateTask()
 
-    Dim item As New ListViewItem
+    Dim item As ListViewItem
     Dim largestId As Integer = 0
     Dim taskId As Integer
     Dim task As Task
@@ -904,7 +902,7 @@ Public Class frmMain
         For Each task In m_colTasks
 
           ' Must stay in the "description~seconds" form that ReadTasksFromFile parses.
-          swWriteTasksToFile.WriteLine(task.Description & "~" & CInt(task.TotalTime))
+          swWriteTasksToFile.WriteLine(task.Description & "~" & task.TotalTime)
 
         Next
 
@@ -1201,15 +1199,15 @@ Public Class frmMain
     Dim MM As Integer
     Dim SS As Integer
 
-    Dim secs As Integer = CInt(timeInSecs)
+    Dim secs As Integer = timeInSecs
 
-    HH = CInt(secs \ 3600)
+    HH = secs \ 3600
 
-    secs = secs - CInt(HH * 3600)
+    secs = secs - HH * 3600
 
-    MM = CInt(secs \ 60)
+    MM = secs \ 60
 
-    SS = CInt(secs - CInt(MM * 60))
+    SS = secs - MM * 60
 
     Return HH.ToString("00") & ":" & MM.ToString("00") & ":" & SS.ToString("00")
 
