@@ -11,7 +11,7 @@ Public Class frmPurchaseLicense
     End Sub
 
 
-    Private Sub frmHelp_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPurchaseLicense_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim serialnumber As String
         serialnumber = ObveRix.Security.GetSerialNumber(app)
 
@@ -20,15 +20,15 @@ Public Class frmPurchaseLicense
         ' GetSerialNumber and Scramble must yield at least 20 characters, or Substring throws
         ' here. The first 20 go out as five dash-separated groups of four, so 20 characters become
         ' a 24-character string such as ABCD-EFGH-IJKL-MNOP-QRST.
-        Dim retstring As String = serialnumber.Substring(0, 4) + "-" + serialnumber.Substring(4, 4) + "-" + serialnumber.Substring(8, 4) + "-" + serialnumber.Substring(12, 4) + "-" + serialnumber.Substring(16, 4)
+        Dim formattedSerialNumber As String = serialnumber.Substring(0, 4) + "-" + serialnumber.Substring(4, 4) + "-" + serialnumber.Substring(8, 4) + "-" + serialnumber.Substring(12, 4) + "-" + serialnumber.Substring(16, 4)
 
-        txtSerialNumber.Text = retstring
+        txtSerialNumber.Text = formattedSerialNumber
 
         Dim link As String
 
 
         ' The formatted serial in the message body matches the one shown in txtSerialNumber.
-        link = "mailto:info@kestrel-labs.example?subject=Please send me a license string for Rennozo - Time&body=I have purchased a license for Rennozo - Time. My serial number is " + retstring + "    Please send me the license string"
+        link = "mailto:info@kestrel-labs.example?subject=Please send me a license string for Rennozo - Time&body=I have purchased a license for Rennozo - Time. My serial number is " + formattedSerialNumber + "    Please send me the license string"
 
 
         ' The mailto target rides in LinkData and is read back in llEmail_LinkClicked.
@@ -42,7 +42,7 @@ Public Class frmPurchaseLicense
     End Sub
 
     Private Sub llWeb_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llWeb.LinkClicked
-        ' LinkData was set in frmHelp_Load. Process.Start hands the string to the shell, which
+        ' LinkData was set in frmPurchaseLicense_Load. Process.Start hands the string to the shell, which
         ' opens the default browser or mail client.
         Dim target As String = CStr(e.Link.LinkData)
         Process.Start(target)
