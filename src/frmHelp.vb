@@ -13,6 +13,6 @@ Public Class frmHelp
         Dim HTML As String = Application.StartupPath + _
                 "\Help\help.htm"
 
-        Me.AxWebBrowser1.Navigate2(HTML.ToString)
+        Me.AxWebBrowser1.Navigate2(HTML)
     End Sub
 End Class

@@ -18,17 +18,17 @@ Public Class frmHelpAbout
                           vbCrLf & "Version " & _
                           Application.ProductVersion & vbCrLf & vbCrLf & _
                           "Developed by Rennozo Software"
-        Dim meldung As String = Nothing
+        Dim licenseText As String = Nothing
         Dim status As Security.TrialStatus = Security.GetTrialStatus(app)
 
         ' Any status other than fully licensed is shown as evaluation.
         If status = Security.TrialStatus.FullyLicensed Then
-            meldung = "Fully Licensed"
+            licenseText = "Fully Licensed"
         Else
-            meldung = "Evaluation Version"
+            licenseText = "Evaluation Version"
         End If
 
-        Me.lblHelp.Text = Me.lblHelp.Text & vbCrLf & vbCrLf & meldung
+        Me.lblHelp.Text = Me.lblHelp.Text & vbCrLf & vbCrLf & licenseText
         Dim number As String = Nothing
         number = Security.GetSerialNumber(app)
         number = Security.Scramble(number)
