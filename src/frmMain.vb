@@ -877,6 +877,8 @@ Public Class frmMain
 
     WriteTasksToFile()
 
+    Me.NotifyIcon1.Visible = False
+
   End Sub
 
   ''' <summary>

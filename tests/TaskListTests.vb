@@ -253,6 +253,7 @@ Public Class TaskListTests
                 Assert.Equal(FormWindowState.Normal, main.WindowState)
                 main.mnuFileExit.PerformClick()
                 Assert.False(main.Visible)
+                Assert.False(main.NotifyIcon1.Visible)
             End Sub)
         Assert.Equal({"Alpha~5"}, File.ReadAllLines(TasksFile))
     End Sub
